@@ -48,6 +48,10 @@ Partial Class Form1
     Friend WithEvents Label7 As System.Windows.Forms.Label
     Friend WithEvents ShowMap As System.Windows.Forms.Button
     Friend WithEvents NewMenu As System.Windows.Forms.MenuItem
+    Friend WithEvents ViewMenu As System.Windows.Forms.MenuItem
+    Friend WithEvents EditMenu As System.Windows.Forms.MenuItem
+    Friend WithEvents DeleteMenu As System.Windows.Forms.MenuItem
+    Friend WithEvents RegisterMenu As System.Windows.Forms.MenuItem
     Friend WithEvents Label8 As System.Windows.Forms.Label
 
     'NOTE: The following procedure is required by the Windows Form Designer
@@ -57,9 +61,13 @@ Partial Class Form1
         Me.MainMenu1 = New System.Windows.Forms.MainMenu()
         Me.MenuItem1 = New System.Windows.Forms.MenuItem()
         Me.NewMenu = New System.Windows.Forms.MenuItem()
+        Me.ViewMenu = New System.Windows.Forms.MenuItem()
+        Me.EditMenu = New System.Windows.Forms.MenuItem()
+        Me.DeleteMenu = New System.Windows.Forms.MenuItem()
         Me.MenuItem2 = New System.Windows.Forms.MenuItem()
         Me.AboutMenu = New System.Windows.Forms.MenuItem()
         Me.HelpMenu = New System.Windows.Forms.MenuItem()
+        Me.RegisterMenu = New System.Windows.Forms.MenuItem()
         Me.ExitMenu = New System.Windows.Forms.MenuItem()
         Me.Question = New System.Windows.Forms.Label()
         Me.Rate1 = New System.Windows.Forms.RadioButton()
@@ -107,16 +115,32 @@ Partial Class Form1
         'MenuItem1
         '
         Me.MenuItem1.MenuItems.Add(Me.NewMenu)
+        Me.MenuItem1.MenuItems.Add(Me.ViewMenu)
+        Me.MenuItem1.MenuItems.Add(Me.EditMenu)
+        Me.MenuItem1.MenuItems.Add(Me.DeleteMenu)
         Me.MenuItem1.Text = "Map"
         '
         'NewMenu
         '
         Me.NewMenu.Text = "New"
         '
+        'ViewMenu
+        '
+        Me.ViewMenu.Text = "View"
+        '
+        'EditMenu
+        '
+        Me.EditMenu.Text = "Edit"
+        '
+        'DeleteMenu
+        '
+        Me.DeleteMenu.Text = "Delete"
+        '
         'MenuItem2
         '
         Me.MenuItem2.MenuItems.Add(Me.AboutMenu)
         Me.MenuItem2.MenuItems.Add(Me.HelpMenu)
+        Me.MenuItem2.MenuItems.Add(Me.RegisterMenu)
         Me.MenuItem2.Text = "Help"
         '
         'AboutMenu
@@ -126,6 +150,10 @@ Partial Class Form1
         'HelpMenu
         '
         Me.HelpMenu.Text = "Help"
+        '
+        'RegisterMenu
+        '
+        Me.RegisterMenu.Text = "Register"
         '
         'ExitMenu
         '

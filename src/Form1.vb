@@ -666,9 +666,9 @@ Public Class Form1
     End Sub
 
     'Lekérdezések menüpont
-    Private Sub ViewMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ViewMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ViewMenu.Click
         PopulatePersonsListView(True)
-        ViewForm_Show()
+        Kirak("viewform")
     End Sub
 
 
@@ -681,7 +681,7 @@ Public Class Form1
     End Sub
 
     'Módosítás menüpont
-    Private Sub EditMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub EditMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EditMenu.Click
         PopulatePersonsListView(False)
         Kirak("edittestform")
     End Sub
@@ -774,7 +774,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub RegisterMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RegisterMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RegisterMenu.Click
         Kirak("registerform")
     End Sub
 
@@ -846,7 +846,7 @@ Public Class Form1
         End If
     End Function
 
-    Private Sub DeleteMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub DeleteMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteMenu.Click
         PopulatePersonsListView(True)
         Kirak("deleteform")
     End Sub
