@@ -108,7 +108,8 @@ Public Class JobTests
         While Not IO.File.ReadAllText(Capture).Contains(Expected) And Waited.Elapsed.TotalSeconds < 10
             Threading.Thread.Sleep(100)
         End While
-        Return IO.File.ReadAllText(Capture)
+        ViewerOutput = IO.File.ReadAllText(Capture)
+        IO.File.Delete(Capture)
     End Function
 
     <Fact>
@@ -243,7 +244,7 @@ Public Class JobTests
         Form.RegisterMenu.PerformClick()
         Assert.True(Form.RegCode.Visible)
         Assert.NotEqual("", Form.PPCID.Text)
-        Assert.Equal(Form.PPCID.Text, OpenNETCF.Win32.Core.GetDeviceID())
+        Assert.Equal(OpenNETCF.Win32.Core.GetDeviceID(), Form.PPCID.Text)
         Form.RegCode.Text = "WRONG"
         Form.RegisterButton.PerformClick()
         Assert.Equal("WRONG", Form.RegCode.Text)
