@@ -373,7 +373,9 @@ Public Class Form1
 
                     ' The value name is the person's name as shown in the list, and the value is
                     ' the 42-digit answer string saved by Evaluate_Click.
-                    OnePersonInRegistry = OpenNETCF.Win32.Registry.CurrentUser.OpenSubKey("Software\Evtanex.com\SSM\").GetValue(ChoosePersons.Items(i - 1).Text)
+                    PersonsInRegistry = OpenNETCF.Win32.Registry.CurrentUser.OpenSubKey("Software\Evtanex.com\SSM\")
+                    OnePersonInRegistry = PersonsInRegistry.GetValue(ChoosePersons.Items(i - 1).Text)
+                    PersonsInRegistry.Close()
                     'Kiértékeljük ezt a személyt.
 
                     For j = 0 To 41
@@ -662,6 +664,7 @@ Public Class Form1
 
     'Térkép menüpont
     Private Sub NewMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NewMenu.Click
+        Array.Clear(Answares, 0, Answares.Length)
         Kirak("testform")
     End Sub
 
@@ -702,9 +705,9 @@ Public Class Form1
                 ' This replaces the 20-element array with one exactly as long as the number of
                 ' stored values, one name per saved person.
                 AllPersons = PersonsInRegistry.GetValueNames()          'Az utolsó mentett név sztringtomb formájában belepakolása az AllPersons tömbbe.
-                PersonsInRegistry.Close()
                 NoBody = False
             End If
+            PersonsInRegistry.Close()
         End If
 
 
@@ -757,7 +760,9 @@ Public Class Form1
     Private Sub ChoosePersons_ItemActivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles ChoosePersons.ItemActivate
 
         'Kiértékeljük ezt a személyt.
-        OnePersonInRegistry = Registry.CurrentUser.OpenSubKey("Software\Evtanex.com\SSM\").GetValue(ChoosePersons.Items(ChoosePersons.SelectedIndices(0)).Text)
+        PersonsInRegistry = Registry.CurrentUser.OpenSubKey("Software\Evtanex.com\SSM\")
+        OnePersonInRegistry = PersonsInRegistry.GetValue(ChoosePersons.Items(ChoosePersons.SelectedIndices(0)).Text)
+        PersonsInRegistry.Close()
 
 
         'Itt amennyiben szükséges kiíratjuk ennek a személynek az értékelését.

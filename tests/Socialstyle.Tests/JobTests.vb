@@ -162,6 +162,11 @@ Public Class JobTests
         AssertMarker(DrawMap(), 168, 72)
         Assert.False(Form.Registered())
         Assert.Empty(SavedNames())
+        ' The next test starts with no answers.
+        Form.NewMenu.PerformClick()
+        Assert.False(Form.Rate4.Checked)
+        Form.NextQuestion.PerformClick()
+        Assert.False(Form.Evaluate.Visible)
     End Sub
 
     <Fact>
