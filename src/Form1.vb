@@ -101,8 +101,8 @@ Public Class Form1
 
     Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'A Kérdések tömb feltöltése, az első változóba az első kérdés kerül.
-        Welcome.Image() = WelcomeJPG
-        AboutLogo.Image() = LogoJPG
+        Welcome.Image = WelcomeJPG
+        AboutLogo.Image = LogoJPG
 
         ' The position of each statement decides which average it counts toward, so inserting or
         ' reordering a question changes every score and breaks previously saved answer strings.
@@ -730,7 +730,6 @@ Public Class Form1
             NewPerson.Text = "No person evaluated yet!"
             ChoosePersons.Items.Add(NewPerson)
 
-            ChoosePersons.Enabled = False
             ChoosePersons.Enabled = False
             ShowMap.Enabled = False
             DeleteButton.Enabled = False
